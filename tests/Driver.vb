@@ -54,7 +54,7 @@ Module Driver
                                 Catch ex As Exception
                                     failure = ex
                                 End Try
-                                If f.DialogResult = DialogResult.None Then f.Close()
+                                If f.Visible Then f.Close()
                             End Sub
         tm.Start()
         click()

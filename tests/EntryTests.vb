@@ -1,0 +1,136 @@
+Public Class EntryTests
+    ''' <summary>
+    ''' Opens the registration screen from the menu and types each "reading,kanji" card, pressing
+    ''' とうろく。 after each.
+    ''' </summary>
+    Private Shared Sub Register(menu As frm001, ParamArray cards As String())
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
+                                    Sub(f)
+                                        For Each c In cards
+                                            f.TextBox1.Text = c.Split(","c)(0)
+                                            f.TextBox2.Text = c.Split(","c)(1)
+                                            f.Button1.PerformClick()
+                                        Next
+                                    End Sub)
+    End Sub
+
+    Private Shared Function Cards() As String()
+        Return File.ReadAllLines("記録\unit012.txt").Skip(2).ToArray()
+    End Function
+
+    <Fact>
+    Sub Registered_cards_go_to_the_record_file_and_the_last_three_show()
+        NewFolder()
+        Dim menu = OpenMenu("unit", "12")
+        Dim shown As String = Nothing
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
+                                    Sub(f)
+                                        For Each c In {"いち,一", "に,二", "さん,三", "し,四"}
+                                            f.TextBox1.Text = c.Split(","c)(0)
+                                            f.TextBox2.Text = c.Split(","c)(1)
+                                            f.Button1.PerformClick()
+                                        Next
+                                        shown = String.Join("|", f.Label8.Text, f.Label11.Text, f.Label9.Text, f.Label12.Text, f.Label10.Text, f.Label13.Text, f.ProgressBar1.Value)
+                                        f.Button2.PerformClick()
+                                    End Sub)
+        Assert.Equal("2@ に|二|3@ さん|三|4@ し|四|4", shown)
+        Dim lines = File.ReadAllLines("記録\unit012.txt")
+        Assert.Equal("unit012.txt", lines(0))
+        Assert.Matches("^\d{4}/\d\d/\d\d \d\d:\d\d:\d\d$", lines(1))
+        Assert.Equal({"いち", "一", "0", "0", "に", "二", "0", "0", "さん", "三", "0", "0", "し", "四", "0", "0"}, Cards())
+        Assert.True(menu.Visible)
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub File_name_is_normalized_and_kept_in_the_history()
+        NewFolder()
+        File.WriteAllLines("setting.ini", {"""x""", """1""", """.txt"""}.Concat(Enumerable.Range(1, 200).Select(Function(n) """old" & Format(n, "000") & ".txt""")))
+        Dim menu = OpenMenu(" unit ", "7")
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick())
+        Assert.Equal({"unit", "007"}, {menu.TextBox2.Text, menu.TextBox3.Text})
+        Assert.Equal(200, menu.ComboBox2.Items.Count)
+        Assert.Equal({"old002.txt", "unit007.txt"}, {menu.ComboBox2.Items(0), menu.ComboBox2.Items(199)})
+        menu.TextBox3.Text = "abc"
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick())
+        Assert.Equal("000", menu.TextBox3.Text)
+        Assert.True(File.Exists("記録/unit000.txt"))
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub A_blank_box_takes_the_other_and_two_blanks_save_nothing()
+        NewFolder()
+        Dim menu = OpenMenu("unit")
+        Register(menu, "かな,", ",漢", ",")
+        Assert.Equal({"かな", "かな", "0", "0", "漢", "漢", "0", "0"}, Cards())
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub Quoted_record_file_is_read_and_rewritten_in_plain_lines()
+        NewFolder()
+        Directory.CreateDirectory("記録")
+        File.WriteAllText("記録\unit012.txt", """unit012.txt""" & vbCrLf & """2026/01/01 10:00:00""" & vbCrLf & """あ"",""亜"",3,1" & vbCrLf)
+        Dim menu = OpenMenu("unit")
+        Register(menu, "い,伊")
+        Assert.Equal({"あ", "亜", "3", "1", "い", "伊", "0", "0"}, Cards())
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub The_hundredth_card_raises_the_number_and_closes_the_screen()
+        NewFolder()
+        WriteRecord("unit012.txt", Enumerable.Range(1, 99).Select(Function(n) "k" & n & ",K" & n & ",0,0").ToArray())
+        Dim menu = OpenMenu("unit")
+        Dim closed As Boolean
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
+                                    Sub(f)
+                                        f.TextBox1.Text = "last"
+                                        f.Button1.PerformClick()
+                                        closed = Not f.Visible
+                                    End Sub)
+        Assert.True(closed)
+        Assert.Equal("013", menu.TextBox3.Text)
+        Assert.Equal(400, Cards().Length)
+        Assert.Equal("last", Cards()(396))
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub The_two_lucky_words_show_the_atari_message()
+        NewFolder()
+        Dim menu = OpenMenu("unit")
+        Dim captions As New List(Of String)
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
+                                    Sub(f)
+                                        For Each word In {"pinghost001", "メニュー", "山"}
+                                            f.TextBox2.Text = word
+                                            captions.Add(OnMessage(Sub() f.Button1.PerformClick()))
+                                        Next
+                                    End Sub)
+        Assert.Equal({"あたり(^^♪", "あたり(^^♪", Nothing}, captions)
+        Assert.Equal(12, Cards().Length)
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub Enter_moves_from_the_reading_to_the_kanji_and_on_to_the_button()
+        NewFolder()
+        Dim menu = OpenMenu("unit")
+        Dim focused As New List(Of Control)
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
+                                    Sub(f)
+                                        Dim keyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                        keyDown.Invoke(f.TextBox1, {New KeyEventArgs(Keys.Enter)})
+                                        focused.Add(f.ActiveControl)
+                                        keyDown.Invoke(f.TextBox2, {New KeyEventArgs(Keys.Enter)})
+                                        focused.Add(f.ActiveControl)
+                                        focused.Add(f.TextBox2)
+                                        focused.Add(f.Button1)
+                                    End Sub)
+        Assert.Same(focused(2), focused(0))
+        Assert.Same(focused(3), focused(1))
+        menu.Close()
+    End Sub
+End Class
