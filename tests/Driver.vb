@@ -31,7 +31,7 @@ Module Driver
             menu.TextBox2.Text = name
             menu.TextBox3.Text = number
         End If
-        menu.ComboBox1.SelectedIndex = mark
+        If mark > 0 Then menu.ComboBox1.SelectedIndex = mark
         Return menu
     End Function
 

@@ -12,7 +12,7 @@ Public Class MenuTests
         WriteSettings()
         Dim menu As frm001 = Nothing
         Assert.Null(OnDialog(Of EStart)(Sub() menu = OpenMenu()))
-        Assert.Equal({"unit", "012", ".txt"}, {menu.TextBox2.Text, menu.TextBox3.Text, menu.TextBox4.Text})
+        Assert.Equal({"unit", "012", ".txt", "スペード♠"}, {menu.TextBox2.Text, menu.TextBox3.Text, menu.TextBox4.Text, menu.ComboBox1.Text})
         Assert.Equal({"unit012.txt", "abc001.txt"}, menu.ComboBox2.Items.Cast(Of String)().ToArray())
         Assert.Equal("★ 12" & vbCrLf & "★ 30" & vbCrLf & "★ 5  (MAX) 40", menu.Label4.Text)
         menu.Close()
