@@ -1,18 +1,22 @@
 Public Class EntryTests
     ''' <summary>
-    ''' Opens the registration screen from the menu and types each "reading,kanji" card, pressing
-    ''' とうろく。 after each.
+    ''' Opens the registration screen from the menu, types each "reading,kanji" card, pressing
+    ''' とうろく。 after each, and leaves with 戻る。. Returns the screen, closed.
     ''' </summary>
-    Private Shared Sub Register(menu As frm001, ParamArray cards As String())
+    Private Shared Function Register(menu As frm001, ParamArray cards As String()) As KanjiEntryForm
+        Dim screen As KanjiEntryForm = Nothing
         OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
                                     Sub(f)
+                                        screen = f
                                         For Each c In cards
                                             f.TextBox1.Text = c.Split(","c)(0)
                                             f.TextBox2.Text = c.Split(","c)(1)
                                             f.Button1.PerformClick()
                                         Next
+                                        f.Button2.PerformClick()
                                     End Sub)
-    End Sub
+        Return screen
+    End Function
 
     Private Shared Function Cards() As String()
         Return File.ReadAllLines("記録\unit012.txt").Skip(2).ToArray()
@@ -22,17 +26,8 @@ Public Class EntryTests
     Sub Registered_cards_go_to_the_record_file_and_the_last_three_show()
         NewFolder()
         Dim menu = OpenMenu("unit", "12")
-        Dim shown As String = Nothing
-        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
-                                    Sub(f)
-                                        For Each c In {"いち,一", "に,二", "さん,三", "し,四"}
-                                            f.TextBox1.Text = c.Split(","c)(0)
-                                            f.TextBox2.Text = c.Split(","c)(1)
-                                            f.Button1.PerformClick()
-                                        Next
-                                        shown = String.Join("|", f.Label8.Text, f.Label11.Text, f.Label9.Text, f.Label12.Text, f.Label10.Text, f.Label13.Text, f.ProgressBar1.Value)
-                                        f.Button2.PerformClick()
-                                    End Sub)
+        Dim f = Register(menu, "いち,一", "に,二", "さん,三", "し,四")
+        Dim shown = String.Join("|", f.Label8.Text, f.Label11.Text, f.Label9.Text, f.Label12.Text, f.Label10.Text, f.Label13.Text, f.ProgressBar1.Value)
         Assert.Equal("2@ に|二|3@ さん|三|4@ し|四|4", shown)
         Dim lines = File.ReadAllLines("記録\unit012.txt")
         Assert.Equal("unit012.txt", lines(0))
