@@ -22,6 +22,15 @@ Module Driver
     End Sub
 
     ''' <summary>
+    ''' Writes 記録\unit012.txt in the quoted format, as VB's WriteLine writes it: one card, あ / 亜,
+    ''' 3 flips, mastered once.
+    ''' </summary>
+    Sub WriteQuotedRecord()
+        Directory.CreateDirectory("記録")
+        File.WriteAllText("記録\unit012.txt", """unit012.txt""" & vbCrLf & """2026/01/01 10:00:00""" & vbCrLf & """あ"",""亜"",3,1" & vbCrLf)
+    End Sub
+
+    ''' <summary>
     ''' Opens the menu as the program does, with its file-name boxes set and the mark chosen.
     ''' </summary>
     Function OpenMenu(Optional name As String = Nothing, Optional number As String = "012", Optional mark As Integer = 0) As frm001

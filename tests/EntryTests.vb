@@ -65,8 +65,7 @@ Public Class EntryTests
     <Fact>
     Sub Quoted_record_file_is_read_and_rewritten_in_plain_lines()
         NewFolder()
-        Directory.CreateDirectory("記録")
-        File.WriteAllText("記録\unit012.txt", """unit012.txt""" & vbCrLf & """2026/01/01 10:00:00""" & vbCrLf & """あ"",""亜"",3,1" & vbCrLf)
+        WriteQuotedRecord()
         Dim menu = OpenMenu("unit")
         Register(menu, "い,伊")
         Assert.Equal({"あ", "亜", "3", "1", "い", "伊", "0", "0"}, Cards())
@@ -113,19 +112,16 @@ Public Class EntryTests
     Sub Enter_moves_from_the_reading_to_the_kanji_and_on_to_the_button()
         NewFolder()
         Dim menu = OpenMenu("unit")
-        Dim focused As New List(Of Control)
+        Dim moved As New List(Of Boolean)
         OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
                                     Sub(f)
                                         Dim keyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                         keyDown.Invoke(f.TextBox1, {New KeyEventArgs(Keys.Enter)})
-                                        focused.Add(f.ActiveControl)
+                                        moved.Add(f.ActiveControl Is f.TextBox2)
                                         keyDown.Invoke(f.TextBox2, {New KeyEventArgs(Keys.Enter)})
-                                        focused.Add(f.ActiveControl)
-                                        focused.Add(f.TextBox2)
-                                        focused.Add(f.Button1)
+                                        moved.Add(f.ActiveControl Is f.Button1)
                                     End Sub)
-        Assert.Same(focused(2), focused(0))
-        Assert.Same(focused(3), focused(1))
+        Assert.Equal({True, True}, moved)
         menu.Close()
     End Sub
 End Class

@@ -45,8 +45,7 @@ Public Class StudyTests
     <Fact>
     Sub Quoted_record_file_is_read()
         NewFolder()
-        Directory.CreateDirectory("記録")
-        File.WriteAllText("記録\unit012.txt", """unit012.txt""" & vbCrLf & """2026/01/01 10:00:00""" & vbCrLf & """あ"",""亜"",3,1" & vbCrLf)
+        WriteQuotedRecord()
         Dim menu = OpenMenu("unit")
         Dim seen As String = Nothing
         Study(menu, Sub(s) seen = String.Join("|", s.Label3.Text, s.Label2.Text, Card(s, 100).Text, SharedState.endStudy(100)))
