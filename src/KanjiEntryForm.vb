@@ -75,7 +75,14 @@ Public Class KanjiEntryForm
         Exit Sub
 
 L0:
-        Dp.Close()
+        If Dp Is Nothing Then
+            ' The record file could not be opened, so the screen closes before a save could
+            ' overwrite the cards it holds.
+            MsgBox(Err.Description, MsgBoxStyle.OkOnly, Me.Text)
+            Me.Close()
+        Else
+            Dp.Close()
+        End If
         FileClose(FindHandle)
 
     End Sub
@@ -151,9 +158,9 @@ L0:
         result = TextBox1.Focus()
         Exit Sub
 L0:
-        ' Any error skips only the failing statement and carries on, so the rest of the save and
-        ' the screen update still run.
-        Resume Next
+        ' A failed save is shown and ends the click, so the card is not counted and stays in the
+        ' boxes.
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, Me.Text)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -72,7 +72,7 @@ Public Class KanjiStudyForm
         i = 0
         j = 0
         ' Each sort copies the words into slots 100 and up in display order and moves i to 100. An
-        ' unmatched mark leaves i at 0, so the cards show the file-order slots.
+        ' unmatched mark takes file order, as スペード does.
         Select Case F1.ComboBox1.Text
             Case "スペード♠"
                 sortSPADE(i)
@@ -84,6 +84,8 @@ Public Class KanjiStudyForm
                 sortCLUB(i)
             Case "JOKER"
                 sortJOKER(i)
+            Case Else
+                sortSPADE(i)
         End Select
         ' makeButton advances i by ten per tab, so the first slot is kept here to become the
         ' current card.
@@ -136,7 +138,7 @@ Public Class KanjiStudyForm
 ' Any failure while reading lands here. The words read so far are still counted, though later
 ' steps such as building tabs may not have run.
 endFrm003Load:
-        sr.Close()
+        If sr IsNot Nothing Then sr.Close()
         FileClose(readFile)
         maxNumber = crtNumber
     End Sub
@@ -983,12 +985,11 @@ endFrm003Load:
         anGou = ""
         Exit Sub
 
-' Resume Next carries on after the failing statement, so the message box and labels still update
-' after a write error.
+' A write error is shown in place of the save message, and the labels keep the last save.
 endButton3_Click:
-        sw.Close()
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "漢字学習")
+        If sw IsNot Nothing Then sw.Close()
         FileClose(writeFile)
-        Resume Next
     End Sub
 
     Private Sub KanjiStudyForm_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize

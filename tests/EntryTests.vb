@@ -124,4 +124,26 @@ Public Class EntryTests
         Assert.Equal({True, True}, moved)
         menu.Close()
     End Sub
+
+    <Fact>
+    Sub A_record_file_that_cannot_be_opened_is_reported_and_nothing_is_counted()
+        NewFolder()
+        WriteRecord("unit012.txt", "あ,亜,0,0")
+        Dim menu = OpenMenu("unit")
+        Dim seen As New List(Of String)
+        Using lock As New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+            seen.Add(OnMessage(Sub() menu.Button3.PerformClick()))
+        End Using
+        seen.Add(String.Join(" ", Cards()))
+        OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
+                                    Sub(f)
+                                        f.TextBox1.Text = "い"
+                                        Using lock As New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+                                            seen.Add(OnMessage(Sub() f.Button1.PerformClick()))
+                                        End Using
+                                        seen.Add(f.ProgressBar1.Value & " " & f.TextBox1.Text)
+                                    End Sub)
+        Assert.Equal({"かんじとうろく。 ★ unit012.txt", "あ 亜 0 0", "かんじとうろく。 ★ unit012.txt", "1 い"}, seen)
+        menu.Close()
+    End Sub
 End Class

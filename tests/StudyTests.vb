@@ -43,6 +43,33 @@ Public Class StudyTests
     End Sub
 
     <Fact>
+    Sub Without_a_mark_the_cards_keep_file_order_and_a_flip_counts_once()
+        NewFolder()
+        WriteRecord("unit012.txt", Words(3))
+        Dim menu = OpenMenu("unit", mark:=1)
+        ' Studying with ハート first leaves each word's position in sortA, where a flip with no mark
+        ' must not reach.
+        Study(menu, Nothing)
+        menu.ComboBox1.SelectedIndex = -1
+        Study(menu, Sub(s)
+                        DirectCast(s.TabControl1.TabPages(0).Controls(1), Button).PerformClick()
+                        OnMessage(Sub() s.Button3.PerformClick())
+                    End Sub)
+        Assert.Equal({"k0", "K0", "0", "0", "k1", "K1", "1", "0", "k2", "K2", "0", "0"}, File.ReadAllLines("記録\unit012.txt").Skip(2))
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub Before_any_card_is_registered_the_screen_opens_empty()
+        NewFolder()
+        Dim menu = OpenMenu("unit")
+        Dim tabs = -1
+        Study(menu, Sub(s) tabs = s.TabControl1.TabPages.Count)
+        Assert.Equal(0, tabs)
+        menu.Close()
+    End Sub
+
+    <Fact>
     Sub Quoted_record_file_is_read()
         NewFolder()
         WriteQuotedRecord()
@@ -111,6 +138,22 @@ Public Class StudyTests
         Dim print = File.ReadAllLines("記録\unit012印刷.csv")
         Assert.Equal("""unit012印刷.csv""", print(0))
         Assert.Equal({"""k0"",""K0""", """k1"",""K1""", """k2"",""K2""", """k4"",""K4""", """k5"",""K5"""}, print.Skip(2))
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Sub A_save_that_fails_is_reported_and_not_shown_as_done()
+        NewFolder()
+        WriteRecord("unit012.txt", Words(1))
+        Dim menu = OpenMenu("unit")
+        Dim seen As New List(Of String)
+        Study(menu, Sub(s)
+                        Using lock As New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+                            seen.Add(OnMessage(Sub() s.Button3.PerformClick()))
+                        End Using
+                        seen.Add(s.Label2.Text)
+                    End Sub)
+        Assert.Equal({"漢字学習", "2026/01/01 10:00:00"}, seen)
         menu.Close()
     End Sub
 
