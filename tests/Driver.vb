@@ -31,6 +31,13 @@ Module Driver
     End Sub
 
     ''' <summary>
+    ''' Holds 記録\unit012.txt open with no sharing, as another program that has it open would.
+    ''' </summary>
+    Function LockRecord() As FileStream
+        Return New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+    End Function
+
+    ''' <summary>
     ''' Opens the menu as the program does, with its file-name boxes set and the mark chosen.
     ''' </summary>
     Function OpenMenu(Optional name As String = Nothing, Optional number As String = "012", Optional mark As Integer = 0) As frm001

@@ -131,14 +131,14 @@ Public Class EntryTests
         WriteRecord("unit012.txt", "あ,亜,0,0")
         Dim menu = OpenMenu("unit")
         Dim seen As New List(Of String)
-        Using lock As New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+        Using lock = LockRecord()
             seen.Add(OnMessage(Sub() menu.Button3.PerformClick()))
         End Using
         seen.Add(String.Join(" ", Cards()))
         OnDialog(Of KanjiEntryForm)(Sub() menu.Button3.PerformClick(),
                                     Sub(f)
                                         f.TextBox1.Text = "い"
-                                        Using lock As New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+                                        Using lock = LockRecord()
                                             seen.Add(OnMessage(Sub() f.Button1.PerformClick()))
                                         End Using
                                         seen.Add(f.ProgressBar1.Value & " " & f.TextBox1.Text)

@@ -148,7 +148,7 @@ Public Class StudyTests
         Dim menu = OpenMenu("unit")
         Dim seen As New List(Of String)
         Study(menu, Sub(s)
-                        Using lock As New FileStream("記録/unit012.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+                        Using lock = LockRecord()
                             seen.Add(OnMessage(Sub() s.Button3.PerformClick()))
                         End Using
                         seen.Add(s.Label2.Text)
