@@ -8,7 +8,7 @@ Public Class KanjiEntryForm
     Dim Acount(100) As Integer
     Dim endStudy(100) As Integer
     Dim crtNumber As Integer
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub KanjiEntryForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         On Error GoTo L0
         Dim FindHandle As Integer

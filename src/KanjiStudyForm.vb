@@ -8,7 +8,7 @@ Public Class KanjiStudyForm
     Dim anGou As String
 
     Private Sub KanjiStudyForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        On Error GoTo endFrm003Load
+        On Error GoTo endKanjiStudyForm_Load
 
         Dim readFile As Integer = FreeFile()
         Dim i, j, jj As Integer
@@ -137,7 +137,7 @@ Public Class KanjiStudyForm
 
 ' Any failure while reading lands here. The words read so far are still counted, though later
 ' steps such as building tabs may not have run.
-endFrm003Load:
+endKanjiStudyForm_Load:
         If sr IsNot Nothing Then sr.Close()
         FileClose(readFile)
         maxNumber = crtNumber
