@@ -11,8 +11,8 @@ Public Class KanjiEntryForm
     Private Sub KanjiEntryForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         On Error GoTo L0
-        Dim FindHandle As Integer
-        FindHandle = FreeFile()
+        Dim fileNumber As Integer
+        fileNumber = FreeFile()
         '****ファイルを読み込む******
         Dim Dp As StreamReader
         Dim Dpname As String
@@ -21,8 +21,8 @@ Public Class KanjiEntryForm
         Me.Text = "かんじとうろく。 ★ " & SharedState.F1.TextBox2.Text & SharedState.F1.TextBox3.Text & SharedState.F1.TextBox4.Text
         ' Opening for Append and closing at once creates an empty file for a new user, so the
         ' StreamReader below finds a file to open.
-        FileOpen(FindHandle, Dpname, OpenMode.Append)
-        FileClose(FindHandle)
+        FileOpen(fileNumber, Dpname, OpenMode.Append)
+        FileClose(fileNumber)
         Dp = New StreamReader(Dpname, False)
         userName = Dp.ReadLine()
         ' A leading double quote marks the quoted format, which Input reads field by field.
@@ -42,17 +42,17 @@ Public Class KanjiEntryForm
             Dp.Close()
         Else
             Dp.Close()
-            FileOpen(FindHandle, Dpname, OpenMode.Input)
-            Input(FindHandle, userName)                '名前
-            Input(FindHandle, lastUpdate)              '最終更新（履歴)
-            Do While (Not EOF(FindHandle))
-                Input(FindHandle, kana(crtNumber))
-                Input(FindHandle, kanji(crtNumber))
-                Input(FindHandle, Acount(crtNumber))
-                Input(FindHandle, endStudy(crtNumber))
+            FileOpen(fileNumber, Dpname, OpenMode.Input)
+            Input(fileNumber, userName)                '名前
+            Input(fileNumber, lastUpdate)              '最終更新（履歴)
+            Do While (Not EOF(fileNumber))
+                Input(fileNumber, kana(crtNumber))
+                Input(fileNumber, kanji(crtNumber))
+                Input(fileNumber, Acount(crtNumber))
+                Input(fileNumber, endStudy(crtNumber))
                 crtNumber = crtNumber + 1
             Loop
-            FileClose(FindHandle)
+            FileClose(fileNumber)
 
         End If
 
@@ -83,7 +83,7 @@ L0:
         Else
             Dp.Close()
         End If
-        FileClose(FindHandle)
+        FileClose(fileNumber)
 
     End Sub
 

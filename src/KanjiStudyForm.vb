@@ -12,7 +12,7 @@ Public Class KanjiStudyForm
 
         Dim readFile As Integer = FreeFile()
         Dim i, j, jj As Integer
-        Dim lineBuf As String = "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text
+        Dim filePath As String = "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text
 
         ' Sizing runs first so the tab pages have their final height and width when makeButton
         ' derives card sizes from them.
@@ -27,10 +27,10 @@ Public Class KanjiStudyForm
 
         ' Opening in append mode creates an empty record file when none exists, so the reader
         ' below can open it on a first run.
-        FileOpen(readFile, lineBuf, OpenMode.Append)
+        FileOpen(readFile, filePath, OpenMode.Append)
         FileClose(readFile)
 
-        Dim sr As New StreamReader(lineBuf, False)
+        Dim sr As New StreamReader(filePath, False)
         userName = sr.ReadLine
         ' Two save formats are read. Plain lines, as the save button writes them, go through the
         ' stream reader. A first line starting with a quote marks the quoted format, which is read
@@ -935,7 +935,7 @@ endKanjiStudyForm_Load:
         Dim i As Integer
         Dim writeFile As Integer = FreeFile()
 
-        Dim lineBuf As String = "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text
+        Dim filePath As String = "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text
 
         ' Saving also counts as one action in intNew1to1.
         intNew1to1 = intNew1to1 + 1
@@ -943,7 +943,7 @@ endKanjiStudyForm_Load:
         ' Directoryの有無を調べる
         System.IO.Directory.CreateDirectory("記録")
 
-        Dim sw As New StreamWriter(lineBuf, False)
+        Dim sw As New StreamWriter(filePath, False)
         sw.Write(F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text & vbCrLf)
 
         kakikomi = Format(Now, "yyyy/MM/dd HH:mm:ss")
@@ -960,8 +960,8 @@ endKanjiStudyForm_Load:
         ' The CSV export runs only when the last digits of the last four cards clicked spell this
         ' sequence. Pressing the mastered or forgotten button in between clears the sequence.
         If anGou = "5241" Then
-            lineBuf = "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & "印刷.csv"
-            FileOpen(writeFile, lineBuf, OpenMode.Output)
+            filePath = "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & "印刷.csv"
+            FileOpen(writeFile, filePath, OpenMode.Output)
             WriteLine(writeFile, F1.TextBox2.Text & F1.TextBox3.Text & "印刷.csv")
             kakikomi = Format(Now, "yyyy/MM/dd HH:mm:ss")
             WriteLine(writeFile, kakikomi)        'Date of Generation
