@@ -89,7 +89,6 @@ L0:
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim i As Integer
-        Dim result As Boolean
         On Error GoTo L0
         Dim Dpname As String
         Dpname = "記録\" & SharedState.F1.TextBox2.Text & SharedState.F1.TextBox3.Text & SharedState.F1.TextBox4.Text
@@ -134,7 +133,7 @@ L0:
             ' At 100 cards, TextBox3 on F1 goes up by one as three digits, for example "041" to
             ' "042". The next set then goes to a new file name.
             If crtNumber >= 100 Then
-                SharedState.F1.TextBox3.Text = Microsoft.VisualBasic.Format(Val(SharedState.F1.TextBox3.Text) + 1, "000")     'ついでにユーザーＩＤもアップ
+                SharedState.F1.TextBox3.Text = Format(Val(SharedState.F1.TextBox3.Text) + 1, "000")     'ついでにユーザーＩＤもアップ
                 Dp.Close()
                 Me.Close()
             End If
@@ -155,7 +154,7 @@ L0:
         TextBox1.Text = ""
         TextBox2.Text = ""
         ProgressBar1.Value = crtNumber
-        result = TextBox1.Focus()
+        TextBox1.Focus()
         Exit Sub
 L0:
         ' A failed save is shown and ends the click, so the card is not counted and stays in the
@@ -177,13 +176,11 @@ L0:
     ''' Enter moves from the reading box to the kanji box, then on to the register button.
     ''' </summary>
     Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
-        Dim result As Boolean
-        If e.KeyValue = Keys.Enter Then result = TextBox2.Focus()
+        If e.KeyValue = Keys.Enter Then TextBox2.Focus()
     End Sub
 
     Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyDown
-        Dim result As Boolean
-        If e.KeyValue = Keys.Enter Then result = Button1.Focus()
+        If e.KeyValue = Keys.Enter Then Button1.Focus()
 
     End Sub
 

@@ -52,7 +52,7 @@ Public Class KanjiStudyForm
         Else
             sr.Close()
 
-            FileOpen(readFile, "記録\" & F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text, OpenMode.Input)
+            FileOpen(readFile, filePath, OpenMode.Input)
             Input(readFile, userName)
             Me.Label3.Text = userName
             Input(readFile, lastUpdate)
@@ -508,7 +508,6 @@ endKanjiStudyForm_Load:
         ' カーソル位置を増加させる。
         a = a + 1
         onMakeBtn = "off"
-        Exit Sub
     End Sub
 
     Private Sub btn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -941,7 +940,7 @@ endKanjiStudyForm_Load:
         intNew1to1 = intNew1to1 + 1
 
         ' Directoryの有無を調べる
-        System.IO.Directory.CreateDirectory("記録")
+        Directory.CreateDirectory("記録")
 
         Dim sw As New StreamWriter(filePath, False)
         sw.Write(F1.TextBox2.Text & F1.TextBox3.Text & F1.TextBox4.Text & vbCrLf)
